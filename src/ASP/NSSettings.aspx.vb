@@ -55,7 +55,7 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Private Function __BuildControlFaviconLink() As HtmlLink
             Dim link As New HtmlLink()
-            link.SetAttribute("rel", "shortcut icon")
+            DirectCast(link, IAttributeAccessor).SetAttribute("rel", "shortcut icon")
             link.Href = "../Img/favicon.ico"
             Return link
         End Function
@@ -64,8 +64,8 @@ Namespace ASP
         Private Function __BuildControlStyleLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "../css/EMRStyle.css"
-            link.SetAttribute("rel", "stylesheet")
-            link.SetAttribute("type", "text/css")
+            DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
+            DirectCast(link, IAttributeAccessor).SetAttribute("type", "text/css")
             Return link
         End Function
 
@@ -73,8 +73,8 @@ Namespace ASP
         Private Function __BuildControlPatientRecordLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "../CSS/EMRPatientRecord.css"
-            link.SetAttribute("rel", "stylesheet")
-            link.SetAttribute("type", "text/css")
+            DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
+            DirectCast(link, IAttributeAccessor).SetAttribute("type", "text/css")
             Return link
         End Function
 
@@ -82,7 +82,7 @@ Namespace ASP
         Private Function __BuildControlJQueryUILink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css"
-            link.SetAttribute("rel", "stylesheet")
+            DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
             Return link
         End Function
 
@@ -161,9 +161,9 @@ Namespace ASP
             labelControl.TemplateControl = Me
             ' The for attribute names the list by its server ID. It only points at the list while
             ' the rendered id stays "DdlOutLet".
-            labelControl.SetAttribute("for", "DdlOutLet")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("for", "DdlOutLet")
             labelControl.ID = "lblOutLet"
-            labelControl.SetAttribute("style", "float: right;color:black;font-size:13px; margin-right: 10px;")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("style", "float: right;color:black;font-size:13px; margin-right: 10px;")
             Dim parser As IParserAccessor = labelControl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                OUTLET" & vbCrLf & "                            "))
             Return labelControl
@@ -174,11 +174,11 @@ Namespace ASP
             Dim inputButton As New HtmlInputButton()
             btnChangeOutletSetting = inputButton
             inputButton.TemplateControl = Me
-            inputButton.SetAttribute("type", "button")
+            DirectCast(inputButton, IAttributeAccessor).SetAttribute("type", "button")
             inputButton.ID = "btnChangeOutletSetting"
             ' The button is hidden with display:none and has no access key, so a user cannot click
             ' it directly. Only script can trigger it.
-            inputButton.SetAttribute("style", "display: none")
+            DirectCast(inputButton, IAttributeAccessor).SetAttribute("style", "display: none")
             Return inputButton
         End Function
 
@@ -187,7 +187,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkShowSignificentData = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkShowSignificentData"
             Return box
         End Function
@@ -197,7 +197,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkHideDrugScheduleColumn = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkHideDrugScheduleColumn"
             Return box
         End Function
@@ -207,7 +207,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkVrblOrdrEyewitness = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkVrblOrdrEyewitness"
             Return box
         End Function
@@ -217,7 +217,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkDischargePatients = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkDischargePatients"
             Return box
         End Function
@@ -227,7 +227,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkZeroStockMedicines = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkZeroStockMedicines"
             Return box
         End Function
@@ -237,7 +237,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkAutoVerification = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkAutoVerification"
             Return box
         End Function
@@ -247,7 +247,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkBladder = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkBladder"
             Return box
         End Function
@@ -257,7 +257,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkLabtype = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkLabtype"
             Return box
         End Function
@@ -267,10 +267,10 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkPathologyType = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkPathologyType"
             ' This is the only checkbox with its own margin. It lines up with the cell beside it.
-            box.SetAttribute("style", "margin-left: 1.7%;")
+            DirectCast(box, IAttributeAccessor).SetAttribute("style", "margin-left: 1.7%;")
             Return box
         End Function
 
@@ -280,17 +280,17 @@ Namespace ASP
             Dim hoursInput As New HtmlInputText()
             txtLmtEntryDateHours = hoursInput
             hoursInput.TemplateControl = Me
-            hoursInput.SetAttribute("type", "text")
+            DirectCast(hoursInput, IAttributeAccessor).SetAttribute("type", "text")
             hoursInput.ID = "txtLmtEntryDateHours"
-            hoursInput.SetAttribute("onkeypress", "return numPlusOnly(event);")
-            hoursInput.SetAttribute("style", "width: 3%; margin-left: 0%;")
+            DirectCast(hoursInput, IAttributeAccessor).SetAttribute("onkeypress", "return numPlusOnly(event);")
+            DirectCast(hoursInput, IAttributeAccessor).SetAttribute("style", "width: 3%; margin-left: 0%;")
             ' MaxLength 3 caps browser input at three characters. If only digits are typed, the
             ' largest value is 999.
             hoursInput.MaxLength = 3
             ' The placeholder "0" is only hint text. An untouched box posts an empty string, not
             ' 0.
-            hoursInput.SetAttribute("placeholder", "0")
-            hoursInput.SetAttribute("autocomplete", "off")
+            DirectCast(hoursInput, IAttributeAccessor).SetAttribute("placeholder", "0")
+            DirectCast(hoursInput, IAttributeAccessor).SetAttribute("autocomplete", "off")
             Return hoursInput
         End Function
 
@@ -329,7 +329,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkDefaultPharmacy = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkDefaultPharmacy"
             Return box
         End Function
@@ -339,7 +339,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkBlockBillAfterverify = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkBlockBillAfterverify"
             Return box
         End Function
@@ -349,7 +349,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkSchMedRefund = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkSchMedRefund"
             Return box
         End Function
@@ -359,7 +359,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkBillDisc = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkBillDisc"
             Return box
         End Function
@@ -369,7 +369,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkPharmReqOnSchedule = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkPharmReqOnSchedule"
             Return box
         End Function
@@ -379,7 +379,7 @@ Namespace ASP
             Dim box As New HtmlInputCheckBox()
             chkEnableSampRejNotify = box
             box.TemplateControl = Me
-            box.SetAttribute("type", "checkbox")
+            DirectCast(box, IAttributeAccessor).SetAttribute("type", "checkbox")
             box.ID = "chkEnableSampRejNotify"
             Return box
         End Function
@@ -417,7 +417,7 @@ Namespace ASP
             Dim labelControl As New HtmlGenericControl("label")
             Label4 = labelControl
             labelControl.TemplateControl = Me
-            labelControl.SetAttribute("for", "DdlLabCounter")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("for", "DdlLabCounter")
             labelControl.ID = "Label4"
             Dim parser As IParserAccessor = labelControl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            Bill Outlet" & vbCrLf & "                                        "))
@@ -457,7 +457,7 @@ Namespace ASP
             Label3 = labelControl
             labelControl.TemplateControl = Me
             labelControl.ID = "Label3"
-            labelControl.SetAttribute("for", "DdlPhOutlet")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("for", "DdlPhOutlet")
             Dim parser As IParserAccessor = labelControl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            Pharmacy Outlet" & vbCrLf & "                                        "))
             Return labelControl
@@ -496,7 +496,7 @@ Namespace ASP
             Label1 = labelControl
             labelControl.TemplateControl = Me
             labelControl.ID = "Label1"
-            labelControl.SetAttribute("for", "DdlLabCounter")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("for", "DdlLabCounter")
             Dim parser As IParserAccessor = labelControl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            Bill Counter" & vbCrLf & "                                        "))
             Return labelControl
@@ -534,7 +534,7 @@ Namespace ASP
             Dim labelControl As New HtmlGenericControl("label")
             Label2 = labelControl
             labelControl.TemplateControl = Me
-            labelControl.SetAttribute("for", "DdlPhCounter")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("for", "DdlPhCounter")
             labelControl.ID = "Label2"
             Dim parser As IParserAccessor = labelControl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            Pharmacy Counter" & vbCrLf & "                                        "))
@@ -574,7 +574,7 @@ Namespace ASP
             Label5 = labelControl
             labelControl.TemplateControl = Me
             labelControl.ID = "Label5"
-            labelControl.SetAttribute("for", "DdlDefaultPhOutlet")
+            DirectCast(labelControl, IAttributeAccessor).SetAttribute("for", "DdlDefaultPhOutlet")
             Dim parser As IParserAccessor = labelControl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            Default Refund Pharmacy" & vbCrLf & "                                        "))
             Return labelControl
@@ -802,9 +802,9 @@ Namespace ASP
             btnSettingSave = saveButton
             saveButton.TemplateControl = Me
             saveButton.ID = "btnSettingSave"
-            saveButton.SetAttribute("accesskey", "S")
-            saveButton.SetAttribute("class", "NewButton")
-            saveButton.SetAttribute("style", "width: 100px;")
+            DirectCast(saveButton, IAttributeAccessor).SetAttribute("accesskey", "S")
+            DirectCast(saveButton, IAttributeAccessor).SetAttribute("class", "NewButton")
+            DirectCast(saveButton, IAttributeAccessor).SetAttribute("style", "width: 100px;")
             Dim parser As IParserAccessor = saveButton
             ' The caption text carries the Alt+S hint to match accesskey "S".
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            Save[Alt+S]"))
