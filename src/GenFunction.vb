@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Web
-Imports System.Web.UI
-
 ''' <summary>
 ''' Shared helpers of the pages: the session check, the error log and client scripts.
 ''' </summary>

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports Cylaza.Mediware.CAS.Core
-Imports Cylaza.Mediware.CAS.Domain
-
 ''' <summary>
 ''' The BLL as the settings page calls it, on a scratch copy of the seeded data file.
 ''' </summary>

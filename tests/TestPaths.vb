@@ -1,5 +1,3 @@
-Imports System.IO
-
 Friend Module TestPaths
     ''' <summary>
     ''' The project's src folder, found by walking up from the test assembly's folder.

@@ -10,6 +10,7 @@ Namespace ASP
     ''' </summary>
     Public Class ns_nssettings_aspx
         Inherits NS_NSSettings
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -972,7 +973,8 @@ Namespace ASP
             ' until then.
             panelControl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControlSettingsTemplate))
             panelControl.ID = "UpdatePanel3"
-            DirectCast(panelControl, IAttributeAccessor).SetAttribute("style", "width: 100%;")
+            ' Mono's UpdatePanel is no IAttributeAccessor: the cast through Object lets it pass.
+            TryCast(CObj(panelControl), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
             Return panelControl
         End Function
 

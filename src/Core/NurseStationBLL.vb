@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports Cylaza.Mediware.CAS.Domain
-
 Namespace Cylaza.Mediware.CAS.Core
     ''' <summary>
     ''' Nurse-station settings per outlet and the lookup lists of the settings page. A string

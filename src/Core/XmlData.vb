@@ -1,5 +1,3 @@
-Imports System.IO
-
 Namespace Cylaza.Mediware.CAS.Core
     ''' <summary>
     ''' The application's data: one XML file, Mediware.xml, in the folder that the AppDomain's
