@@ -11,13 +11,12 @@ Public Class HostFixture
 
     Public Sub New()
         WebRoot = Path.Combine(Path.GetTempPath(), "ns-host-" & Guid.NewGuid().ToString("N"))
-        For Each folder As String In {"bin", "App_Data"}
-            Directory.CreateDirectory(Path.Combine(WebRoot, folder))
-            For Each source As String In Directory.GetFiles(Path.Combine(TestPaths.SrcDir, folder))
-                File.Copy(source, Path.Combine(WebRoot, folder, Path.GetFileName(source)))
-            Next
+        For Each source As String In Directory.GetFiles(TestPaths.SrcDir, "*", SearchOption.AllDirectories)
+            Dim relative As String = source.Substring(TestPaths.SrcDir.Length + 1)
+            If relative.StartsWith("obj" & Path.DirectorySeparatorChar) OrElse relative.StartsWith("App_Data" & Path.DirectorySeparatorChar & "ErrorLog") Then Continue For
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(WebRoot, relative)))
+            File.Copy(source, Path.Combine(WebRoot, relative))
         Next
-        File.Copy(Path.Combine(TestPaths.SrcDir, "web.config"), Path.Combine(WebRoot, "web.config"))
 
         Dim probe As New TcpListener(IPAddress.Loopback, 0)
         probe.Start()

@@ -88,6 +88,19 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub TheClientScriptIsLinkedAndServed()
+        Dim page As New PageSession(_host)
+        page.SignIn("U001", "OU01")
+        Assert.Contains("<script src=""../Scripts/NSSettings.js"" type=""text/javascript""></script>", page.Html)
+        Assert.Contains("onkeypress=""return numPlusOnly(event);""", page.InputTag("txtLmtEntryDateHours"))
+        Assert.Contains("maxlength=""3""", page.InputTag("txtLmtEntryDateHours"))
+        Dim script As String = page.Get("/Scripts/NSSettings.js")
+        For Each name As String In {"function ShowError(", "function numPlusOnly(", "'btnChangeOutletSetting'", "'#btnSettingClose'"}
+            Assert.Contains(name, script)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AFailureInThePageIsLoggedAndThePageGoesOn()
         ' With the data file gone, every read of the data fails inside the page's methods.
         Dim data As String = Path.Combine(_host.WebRoot, "App_Data", "Mediware.xml")

@@ -9,6 +9,7 @@
     <link href="../css/EMRStyle.css" rel="stylesheet" type="text/css" />
     <link href="../CSS/EMRPatientRecord.css" rel="stylesheet" type="text/css" />
     <link rel="stylesheet" href="../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css" />
+    <script src="../Scripts/NSSettings.js" type="text/javascript"></script>
     <style type="text/css">
         .auto-style3 {
             border: 1px solid #cccccc;
