@@ -33,7 +33,7 @@ Public Class HostFixture
         _host.BeginErrorReadLine()
         For attempt As Integer = 1 To 120
             Try
-                Dim answer As String = New PageSession(Me).Get("/Login.aspx")
+                Call New PageSession(Me).Get("/Login.aspx")
                 Exit For
             Catch ex As WebException When attempt < 120
                 Threading.Thread.Sleep(500)
