@@ -123,9 +123,8 @@ Partial Class NS_NSSettings
 
     ''' <summary>
     ''' Loads settings for the given outlet, or for the session outlet when the code is empty.
-    ''' LoadOutLets and LoadPharmacy must have bound the lists first, because setting SelectedValue
-    ''' to a value not in a list throws. The catch then logs it and the remaining controls keep
-    ''' their previous state.
+    ''' LoadOutLets and LoadPharmacy must have bound the lists first, so that a stored code can be
+    ''' selected. A stored code that its list no longer holds selects the list's placeholder.
     ''' </summary>
     Private Sub LoadNSSettings(Optional ByVal OutLetCode As String = "")
         Try
@@ -161,34 +160,34 @@ Partial Class NS_NSSettings
             End If
             chkBladder.Checked = nsSetVM.SHOWBLADDERIRRGN
 
-            If Not nsSetVM.OU_PHCODE = "" Then
+            If Not nsSetVM.OU_PHCODE = "" AndAlso Me.DdlPhOutlet.Items.FindByValue(nsSetVM.OU_PHCODE) IsNot Nothing Then
                 Me.DdlPhOutlet.SelectedValue = nsSetVM.OU_PHCODE
             Else
-                ' An empty stored code selects the "0" placeholder. The integer is converted
-                ' implicitly to "0" because Option Strict is not on in this file.
+                ' An empty stored code, or one not in the list, selects the "0" placeholder. The
+                ' integer is converted implicitly to "0" because Option Strict is not on in this file.
                 Me.DdlPhOutlet.SelectedValue = 0
             End If
-            If Not nsSetVM.CN_PHCODE = "" Then
+            If Not nsSetVM.CN_PHCODE = "" AndAlso Me.DdlPhCounter.Items.FindByValue(nsSetVM.CN_PHCODE) IsNot Nothing Then
                 Me.DdlPhCounter.SelectedValue = nsSetVM.CN_PHCODE
             Else
                 Me.DdlPhCounter.SelectedValue = 0
             End If
-            If Not nsSetVM.CNLABCODE = "" Then
+            If Not nsSetVM.CNLABCODE = "" AndAlso Me.DdlLabCounter.Items.FindByValue(nsSetVM.CNLABCODE) IsNot Nothing Then
                 Me.DdlLabCounter.SelectedValue = nsSetVM.CNLABCODE
             Else
                 Me.DdlLabCounter.SelectedValue = 0
             End If
-            If Not nsSetVM.OULABCODE = "" Then
+            If Not nsSetVM.OULABCODE = "" AndAlso Me.DdlBilOutlet.Items.FindByValue(nsSetVM.OULABCODE) IsNot Nothing Then
                 Me.DdlBilOutlet.SelectedValue = nsSetVM.OULABCODE
             Else
                 Me.DdlBilOutlet.SelectedValue = 0
             End If
-            If Not nsSetVM.TaxCode = "" Then
+            If Not nsSetVM.TaxCode = "" AndAlso Me.DdlTaxCode.Items.FindByValue(nsSetVM.TaxCode) IsNot Nothing Then
                 Me.DdlTaxCode.SelectedValue = nsSetVM.TaxCode
             Else
                 Me.DdlTaxCode.SelectedValue = 0
             End If
-            If Not nsSetVM.ManufactCode = "" Then
+            If Not nsSetVM.ManufactCode = "" AndAlso Me.DdlManufacture.Items.FindByValue(nsSetVM.ManufactCode) IsNot Nothing Then
                 Me.DdlManufacture.SelectedValue = nsSetVM.ManufactCode
             Else
                 Me.DdlManufacture.SelectedValue = 0
@@ -199,49 +198,49 @@ Partial Class NS_NSSettings
             Else
                 txtLmtEntryDateHours.Value = ""
             End If
-            If Not nsSetVM.Default_OU_PHCODE = "" Then
+            If Not nsSetVM.Default_OU_PHCODE = "" AndAlso Me.DdlDefaultPhOutlet.Items.FindByValue(nsSetVM.Default_OU_PHCODE) IsNot Nothing Then
                 Me.DdlDefaultPhOutlet.SelectedValue = nsSetVM.Default_OU_PHCODE
             Else
                 Me.DdlDefaultPhOutlet.SelectedValue = 0
             End If
             'Intake 
-            If Not nsSetVM.IntakeCategory1 = "" Then
+            If Not nsSetVM.IntakeCategory1 = "" AndAlso Me.DdlIntake1.Items.FindByValue(nsSetVM.IntakeCategory1) IsNot Nothing Then
                 Me.DdlIntake1.SelectedValue = nsSetVM.IntakeCategory1
             Else
                 Me.DdlIntake1.SelectedValue = 0
             End If
-            If Not nsSetVM.IntakeCategory2 = "" Then
+            If Not nsSetVM.IntakeCategory2 = "" AndAlso Me.DdlIntake2.Items.FindByValue(nsSetVM.IntakeCategory2) IsNot Nothing Then
                 Me.DdlIntake2.SelectedValue = nsSetVM.IntakeCategory2
             Else
                 Me.DdlIntake2.SelectedValue = 0
             End If
-            If Not nsSetVM.IntakeCategory3 = "" Then
+            If Not nsSetVM.IntakeCategory3 = "" AndAlso Me.DdlIntake3.Items.FindByValue(nsSetVM.IntakeCategory3) IsNot Nothing Then
                 Me.DdlIntake3.SelectedValue = nsSetVM.IntakeCategory3
             Else
                 Me.DdlIntake3.SelectedValue = 0
             End If
             'Outtake 
-            If Not nsSetVM.OutPutCategory1 = "" Then
+            If Not nsSetVM.OutPutCategory1 = "" AndAlso Me.DdlOutPut1.Items.FindByValue(nsSetVM.OutPutCategory1) IsNot Nothing Then
                 Me.DdlOutPut1.SelectedValue = nsSetVM.OutPutCategory1
             Else
                 Me.DdlOutPut1.SelectedValue = 0
             End If
-            If Not nsSetVM.OutPutCategory2 = "" Then
+            If Not nsSetVM.OutPutCategory2 = "" AndAlso Me.DdlOutPut2.Items.FindByValue(nsSetVM.OutPutCategory2) IsNot Nothing Then
                 Me.DdlOutPut2.SelectedValue = nsSetVM.OutPutCategory2
             Else
                 Me.DdlOutPut2.SelectedValue = 0
             End If
-            If Not nsSetVM.OutPutCategory3 = "" Then
+            If Not nsSetVM.OutPutCategory3 = "" AndAlso Me.DdlOutPut3.Items.FindByValue(nsSetVM.OutPutCategory3) IsNot Nothing Then
                 Me.DdlOutPut3.SelectedValue = nsSetVM.OutPutCategory3
             Else
                 Me.DdlOutPut3.SelectedValue = 0
             End If
-            If Not nsSetVM.OutPutCategory4 = "" Then
+            If Not nsSetVM.OutPutCategory4 = "" AndAlso Me.DdlOutPut4.Items.FindByValue(nsSetVM.OutPutCategory4) IsNot Nothing Then
                 Me.DdlOutPut4.SelectedValue = nsSetVM.OutPutCategory4
             Else
                 Me.DdlOutPut4.SelectedValue = 0
             End If
-            If Not nsSetVM.DefaultPhCode = "" Then
+            If Not nsSetVM.DefaultPhCode = "" AndAlso Me.ddlPharmacy.Items.FindByValue(nsSetVM.DefaultPhCode) IsNot Nothing Then
                 Me.ddlPharmacy.SelectedValue = nsSetVM.DefaultPhCode
             Else
                 Me.ddlPharmacy.SelectedValue = 0

@@ -63,15 +63,25 @@ Public Class PageTests
 
     <Fact>
     Public Sub ChangeOutletReloadsThatOutletsSettings()
-        Dim page As New PageSession(_host)
-        page.SignIn("U001", "OU02")
-        Dim html As String = page.PostBack("btnChangeOutletSetting", New Dictionary(Of String, String) From {{"DdlOutLet", "OU01"}})
-        Assert.Contains("ShowError('Info','Outlet changed to Ward A Nurse Station')", html)
-        Assert.Contains("value=""24""", page.InputTag("txtLmtEntryDateHours"))
-        Assert.Equal("TX12", page.SelectedValue("DdlTaxCode"))
+        ' OU01's pharmacy outlet PO01 is gone from the list; the list shows no choice for OU01, not
+        ' the one left on screen from OU02.
+        Dim data As String = Path.Combine(_host.WebRoot, "App_Data", "Mediware.xml")
+        Dim seeded As String = File.ReadAllText(data)
+        File.WriteAllText(data, Regex.Replace(seeded, "<PharmacyOutlet>\s*<OU_CODE>PO01</OU_CODE>[\s\S]*?</PharmacyOutlet>", ""))
+        Try
+            Dim page As New PageSession(_host)
+            page.SignIn("U001", "OU02")
+            Dim html As String = page.PostBack("btnChangeOutletSetting", New Dictionary(Of String, String) From {{"DdlOutLet", "OU01"}, {"DdlPhOutlet", "PO02"}})
+            Assert.Contains("ShowError('Info','Outlet changed to Ward A Nurse Station')", html)
+            Assert.Contains("value=""24""", page.InputTag("txtLmtEntryDateHours"))
+            Assert.Equal("TX12", page.SelectedValue("DdlTaxCode"))
+            Assert.Equal("0", page.SelectedValue("DdlPhOutlet"))
 
-        html = page.PostBack("btnChangeOutletSetting", New Dictionary(Of String, String) From {{"DdlOutLet", "0"}})
-        Assert.DoesNotContain("Outlet changed", html)
+            html = page.PostBack("btnChangeOutletSetting", New Dictionary(Of String, String) From {{"DdlOutLet", "0"}})
+            Assert.DoesNotContain("Outlet changed", html)
+        Finally
+            File.WriteAllText(data, seeded)
+        End Try
     End Sub
 
     <Fact>
