@@ -128,7 +128,7 @@ Partial Class NS_NSSettings
     ''' </summary>
     Private Sub LoadNSSettings(Optional ByVal OutLetCode As String = "")
         Try
-            Dim nsSetVM As NurseStationDto = New NurseStationDto
+            Dim nsSetVM As NurseStationDto
             Dim nsBLL As NurseStationBLL = New NurseStationBLL
             If String.IsNullOrEmpty(OutLetCode) Then
                 nsSetVM = nsBLL.GetNurseParam(Session("OutletCode"))
@@ -163,34 +163,33 @@ Partial Class NS_NSSettings
             If Not nsSetVM.OU_PHCODE = "" AndAlso Me.DdlPhOutlet.Items.FindByValue(nsSetVM.OU_PHCODE) IsNot Nothing Then
                 Me.DdlPhOutlet.SelectedValue = nsSetVM.OU_PHCODE
             Else
-                ' An empty stored code, or one not in the list, selects the "0" placeholder. The
-                ' integer is converted implicitly to "0" because Option Strict is not on in this file.
-                Me.DdlPhOutlet.SelectedValue = 0
+                ' An empty stored code, or one not in the list, selects the "0" placeholder.
+                Me.DdlPhOutlet.SelectedValue = "0"
             End If
             If Not nsSetVM.CN_PHCODE = "" AndAlso Me.DdlPhCounter.Items.FindByValue(nsSetVM.CN_PHCODE) IsNot Nothing Then
                 Me.DdlPhCounter.SelectedValue = nsSetVM.CN_PHCODE
             Else
-                Me.DdlPhCounter.SelectedValue = 0
+                Me.DdlPhCounter.SelectedValue = "0"
             End If
             If Not nsSetVM.CNLABCODE = "" AndAlso Me.DdlLabCounter.Items.FindByValue(nsSetVM.CNLABCODE) IsNot Nothing Then
                 Me.DdlLabCounter.SelectedValue = nsSetVM.CNLABCODE
             Else
-                Me.DdlLabCounter.SelectedValue = 0
+                Me.DdlLabCounter.SelectedValue = "0"
             End If
             If Not nsSetVM.OULABCODE = "" AndAlso Me.DdlBilOutlet.Items.FindByValue(nsSetVM.OULABCODE) IsNot Nothing Then
                 Me.DdlBilOutlet.SelectedValue = nsSetVM.OULABCODE
             Else
-                Me.DdlBilOutlet.SelectedValue = 0
+                Me.DdlBilOutlet.SelectedValue = "0"
             End If
             If Not nsSetVM.TaxCode = "" AndAlso Me.DdlTaxCode.Items.FindByValue(nsSetVM.TaxCode) IsNot Nothing Then
                 Me.DdlTaxCode.SelectedValue = nsSetVM.TaxCode
             Else
-                Me.DdlTaxCode.SelectedValue = 0
+                Me.DdlTaxCode.SelectedValue = "0"
             End If
             If Not nsSetVM.ManufactCode = "" AndAlso Me.DdlManufacture.Items.FindByValue(nsSetVM.ManufactCode) IsNot Nothing Then
                 Me.DdlManufacture.SelectedValue = nsSetVM.ManufactCode
             Else
-                Me.DdlManufacture.SelectedValue = 0
+                Me.DdlManufacture.SelectedValue = "0"
             End If
             ' An empty stored limit clears the box so a previous outlet's value does not linger.
             If Not nsSetVM.LMTENTRYHOURS = "" Then
@@ -201,49 +200,49 @@ Partial Class NS_NSSettings
             If Not nsSetVM.Default_OU_PHCODE = "" AndAlso Me.DdlDefaultPhOutlet.Items.FindByValue(nsSetVM.Default_OU_PHCODE) IsNot Nothing Then
                 Me.DdlDefaultPhOutlet.SelectedValue = nsSetVM.Default_OU_PHCODE
             Else
-                Me.DdlDefaultPhOutlet.SelectedValue = 0
+                Me.DdlDefaultPhOutlet.SelectedValue = "0"
             End If
             'Intake 
             If Not nsSetVM.IntakeCategory1 = "" AndAlso Me.DdlIntake1.Items.FindByValue(nsSetVM.IntakeCategory1) IsNot Nothing Then
                 Me.DdlIntake1.SelectedValue = nsSetVM.IntakeCategory1
             Else
-                Me.DdlIntake1.SelectedValue = 0
+                Me.DdlIntake1.SelectedValue = "0"
             End If
             If Not nsSetVM.IntakeCategory2 = "" AndAlso Me.DdlIntake2.Items.FindByValue(nsSetVM.IntakeCategory2) IsNot Nothing Then
                 Me.DdlIntake2.SelectedValue = nsSetVM.IntakeCategory2
             Else
-                Me.DdlIntake2.SelectedValue = 0
+                Me.DdlIntake2.SelectedValue = "0"
             End If
             If Not nsSetVM.IntakeCategory3 = "" AndAlso Me.DdlIntake3.Items.FindByValue(nsSetVM.IntakeCategory3) IsNot Nothing Then
                 Me.DdlIntake3.SelectedValue = nsSetVM.IntakeCategory3
             Else
-                Me.DdlIntake3.SelectedValue = 0
+                Me.DdlIntake3.SelectedValue = "0"
             End If
             'Outtake 
             If Not nsSetVM.OutPutCategory1 = "" AndAlso Me.DdlOutPut1.Items.FindByValue(nsSetVM.OutPutCategory1) IsNot Nothing Then
                 Me.DdlOutPut1.SelectedValue = nsSetVM.OutPutCategory1
             Else
-                Me.DdlOutPut1.SelectedValue = 0
+                Me.DdlOutPut1.SelectedValue = "0"
             End If
             If Not nsSetVM.OutPutCategory2 = "" AndAlso Me.DdlOutPut2.Items.FindByValue(nsSetVM.OutPutCategory2) IsNot Nothing Then
                 Me.DdlOutPut2.SelectedValue = nsSetVM.OutPutCategory2
             Else
-                Me.DdlOutPut2.SelectedValue = 0
+                Me.DdlOutPut2.SelectedValue = "0"
             End If
             If Not nsSetVM.OutPutCategory3 = "" AndAlso Me.DdlOutPut3.Items.FindByValue(nsSetVM.OutPutCategory3) IsNot Nothing Then
                 Me.DdlOutPut3.SelectedValue = nsSetVM.OutPutCategory3
             Else
-                Me.DdlOutPut3.SelectedValue = 0
+                Me.DdlOutPut3.SelectedValue = "0"
             End If
             If Not nsSetVM.OutPutCategory4 = "" AndAlso Me.DdlOutPut4.Items.FindByValue(nsSetVM.OutPutCategory4) IsNot Nothing Then
                 Me.DdlOutPut4.SelectedValue = nsSetVM.OutPutCategory4
             Else
-                Me.DdlOutPut4.SelectedValue = 0
+                Me.DdlOutPut4.SelectedValue = "0"
             End If
             If Not nsSetVM.DefaultPhCode = "" AndAlso Me.ddlPharmacy.Items.FindByValue(nsSetVM.DefaultPhCode) IsNot Nothing Then
                 Me.ddlPharmacy.SelectedValue = nsSetVM.DefaultPhCode
             Else
-                Me.ddlPharmacy.SelectedValue = 0
+                Me.ddlPharmacy.SelectedValue = "0"
             End If
 
         Catch ex As Exception
@@ -258,7 +257,7 @@ Partial Class NS_NSSettings
     ''' </summary>
     Private Sub LoadOutLets()
         Dim obLogin As NurseStationBLL = New NurseStationBLL
-        Dim obDt As DataTable = New DataTable
+        Dim obDt As DataTable
         Try
             obDt = obLogin.GetOutlets("", "N", "NS", "")
             Me.DdlOutLet.DataSource = obDt
@@ -405,7 +404,7 @@ Partial Class NS_NSSettings
     Public Sub LoadPharmacy()
         Try
             Dim ObjIPBll As InPatientBLL = New InPatientBLL
-            Dim dt As DataTable = New DataTable
+            Dim dt As DataTable
             dt = ObjIPBll.GetAllPharmacies()
             Me.ddlPharmacy.DataSource = dt
             Me.ddlPharmacy.DataTextField = "PHC_NAME"
@@ -418,7 +417,6 @@ Partial Class NS_NSSettings
             End If
 
         Catch ex As Exception
-            Dim _genFun As GenFunction = New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
 
         End Try
@@ -449,8 +447,7 @@ Partial Class NS_NSSettings
     Private Sub UserPageRights()
         Try
             Dim objMenuBLL As MenuBLL = New MenuBLL
-            Dim dt As DataTable = New DataTable
-            Dim Stordt As DataTable = New DataTable
+            Dim Stordt As DataTable
             Me.DdlOutLet.Visible = False
             Me.lblOutLet.Visible = False
 
@@ -478,7 +475,7 @@ Partial Class NS_NSSettings
     ''' </summary>
     Protected Sub btnChangeOutletSetting_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChangeOutletSetting.ServerClick
         Try
-            If Me.DdlOutLet.SelectedValue.ToString <> "" And Me.DdlOutLet.SelectedValue <> "0" Then
+            If Me.DdlOutLet.SelectedValue <> "" And Me.DdlOutLet.SelectedValue <> "0" Then
                 LoadNSSettings(Me.DdlOutLet.SelectedValue)
                 ' The outlet name is escaped for JavaScript so quotes or backslashes in it cannot
                 ' break the script string.
