@@ -256,10 +256,10 @@ Partial Class NS_NSSettings
     ''' failure in any list leaves the lists after it unbound.
     ''' </summary>
     Private Sub LoadOutLets()
-        Dim obLogin As NurseStationBLL = New NurseStationBLL
+        Dim nsBLL As NurseStationBLL = New NurseStationBLL
         Dim obDt As DataTable
         Try
-            obDt = obLogin.GetOutlets("", "N", "NS", "")
+            obDt = nsBLL.GetOutlets("", "N", "NS", "")
             Me.DdlOutLet.DataSource = obDt
             Me.DdlOutLet.DataTextField = "OUC_DESC"
             Me.DdlOutLet.DataValueField = "OU_Code"
@@ -272,28 +272,28 @@ Partial Class NS_NSSettings
                 Me.DdlOutLet.SelectedValue = Session("OutletCode")
             End If
 
-            obDt = obLogin.GetPharmacyCounter("")
+            obDt = nsBLL.GetPharmacyCounter("")
             Me.DdlPhCounter.DataSource = obDt
             Me.DdlPhCounter.DataTextField = "PCC_DESC"
             Me.DdlPhCounter.DataValueField = "PC_CNTRCODE"
             Me.DdlPhCounter.DataBind()
             Me.DdlPhCounter.Items.Insert(0, New System.Web.UI.WebControls.ListItem("--Select--", "0"))
 
-            obDt = obLogin.GetBillCounter("")
+            obDt = nsBLL.GetBillCounter("")
             Me.DdlLabCounter.DataSource = obDt
             Me.DdlLabCounter.DataTextField = "CNC_DESC"
             Me.DdlLabCounter.DataValueField = "CN_CODE"
             Me.DdlLabCounter.DataBind()
             Me.DdlLabCounter.Items.Insert(0, New System.Web.UI.WebControls.ListItem("--Select--", "0"))
 
-            obDt = obLogin.GetPharmacyOutlet("")
+            obDt = nsBLL.GetPharmacyOutlet("")
             Me.DdlPhOutlet.DataSource = obDt
             Me.DdlPhOutlet.DataTextField = "PHC_NAME"
             Me.DdlPhOutlet.DataValueField = "OU_CODE"
             Me.DdlPhOutlet.DataBind()
             Me.DdlPhOutlet.Items.Insert(0, New System.Web.UI.WebControls.ListItem("--Select--", "0"))
 
-            obDt = obLogin.GetBillOutLets("")
+            obDt = nsBLL.GetBillOutLets("")
             Me.DdlBilOutlet.DataSource = obDt
             Me.DdlBilOutlet.DataTextField = "OUC_DESC"
             Me.DdlBilOutlet.DataValueField = "OU_CODE"
@@ -302,21 +302,21 @@ Partial Class NS_NSSettings
 
             ' The default pharmacy outlet list uses the same source as the pharmacy outlet list,
             ' fetched again.
-            obDt = obLogin.GetPharmacyOutlet("")
+            obDt = nsBLL.GetPharmacyOutlet("")
             Me.DdlDefaultPhOutlet.DataSource = obDt
             Me.DdlDefaultPhOutlet.DataTextField = "PHC_NAME"
             Me.DdlDefaultPhOutlet.DataValueField = "OU_CODE"
             Me.DdlDefaultPhOutlet.DataBind()
             Me.DdlDefaultPhOutlet.Items.Insert(0, New System.Web.UI.WebControls.ListItem("--Select--", "0"))
 
-            obDt = obLogin.GetTaxCode("")
+            obDt = nsBLL.GetTaxCode("")
             Me.DdlTaxCode.DataSource = obDt
             Me.DdlTaxCode.DataTextField = "TXC_DESC"
             Me.DdlTaxCode.DataValueField = "TX_CODE"
             Me.DdlTaxCode.DataBind()
             Me.DdlTaxCode.Items.Insert(0, New System.Web.UI.WebControls.ListItem("--Select--", "0"))
 
-            obDt = obLogin.GetManufacturer("")
+            obDt = nsBLL.GetManufacturer("")
             Me.DdlManufacture.DataSource = obDt
             Me.DdlManufacture.DataTextField = "MFC_DESC"
             Me.DdlManufacture.DataValueField = "MF_CODE"
@@ -325,7 +325,7 @@ Partial Class NS_NSSettings
 
             ' One table feeds the three intake lists. Each list copies the rows into its own
             ' items, so each placeholder insert affects only that list.
-            obDt = obLogin.GetIntakeCategory()
+            obDt = nsBLL.GetIntakeCategory()
 
             Me.DdlIntake1.DataSource = obDt
             Me.DdlIntake1.DataTextField = "IN_CATEGORY"
@@ -346,7 +346,7 @@ Partial Class NS_NSSettings
             Me.DdlIntake3.Items.Insert(0, New System.Web.UI.WebControls.ListItem("--Select--", "0"))
 
             ' Output categories use the same column names as intake categories.
-            obDt = obLogin.GetOutPutCategory()
+            obDt = nsBLL.GetOutPutCategory()
 
             Me.DdlOutPut1.DataSource = obDt
             Me.DdlOutPut1.DataTextField = "IN_CATEGORY"
@@ -447,14 +447,14 @@ Partial Class NS_NSSettings
     Private Sub UserPageRights()
         Try
             Dim objMenuBLL As MenuBLL = New MenuBLL
-            Dim Stordt As DataTable
+            Dim menuRows As DataTable
             Me.DdlOutLet.Visible = False
             Me.lblOutLet.Visible = False
 
-            Stordt = objMenuBLL.GetUserMenuData(Me.Session("HoCode"), Me.Session("UserCode"), Me.Session("UserName"), "NS", "S", "")
-            If Stordt.Rows.Count > 0 Then
+            menuRows = objMenuBLL.GetUserMenuData(Me.Session("HoCode"), Me.Session("UserCode"), Me.Session("UserName"), "NS", "S", "")
+            If menuRows.Rows.Count > 0 Then
                 ' Any matching row is enough; later rows cannot hide the list again.
-                For Each dr As DataRow In Stordt.Select
+                For Each dr As DataRow In menuRows.Select
                     If dr("CMENU_UNIQUEID") = "OUTLETLIST" Then
                         Me.DdlOutLet.Visible = True
                         Me.lblOutLet.Visible = True
